@@ -73,7 +73,7 @@ Public Class Form1
     Private Sub BtnHighlight_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnHighlight.Click
         Dim arr As String()
         ' Each line is one keyword. Lines that are blank or only whitespace are skipped below.
-        arr = Split(txtKeys.Text, vbCrLf)
+        arr = txtKeys.Lines
 
         BtnHighlight.Enabled = False
         Cursor = WaitCursor
