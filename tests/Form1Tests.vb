@@ -98,34 +98,37 @@ Public Class Form1Tests
         End Using
     End Sub
 
+    ' Fills FrmFolder as a user does, then clicks 确定.
+    Private Shared Sub Choose(d As Form, folder As String, withSubfolders As Boolean)
+        Dim dialog = DirectCast(d, FrmFolder)
+        dialog.txtFolder.Text = folder
+        dialog.ChkSubFolder.Checked = withSubfolders
+        dialog.BtnOK.PerformClick()
+    End Sub
+
     <Fact>
     Sub AddFolderListsWordFilesWithOrWithoutSubfolders()
-        Dim dir = NewFolder(), subDir = Path.Combine(dir, "sub"), messages As New List(Of String), refusedStaysOpen As Boolean
-        Directory.CreateDirectory(subDir)
+        Dim dir = NewFolder(), messages As New List(Of String), refusedStaysOpen As Boolean
+        Directory.CreateDirectory(Path.Combine(dir, "sub"))
         For Each name In {"a.doc", "b.docx", "c.txt", "sub/d.doc", "sub/e.docx", "sub/f.txt"}
             File.WriteAllText(Path.Combine(dir, name), "")
         Next
-        Dim choose = Function(folder As String, withSubfolders As Boolean) Sub(d As Form)
-                                                                           Dim dialog = DirectCast(d, FrmFolder)
-                                                                           dialog.txtFolder.Text = folder
-                                                                           dialog.ChkSubFolder.Checked = withSubfolders
-                                                                           dialog.BtnOK.PerformClick()
-                                                                       End Sub
         Using f = ShowForm1()
+            Dim listed = Function() f.ListBox1.Items.Cast(Of String)().Select(Function(p) p.Substring(dir.Length + 1)).OrderBy(Function(p) p)
             Answer(Sub(d)
                        Answer(Reply(messages))
-                       choose("", True)(d)
+                       Choose(d, "", True)
                        refusedStaysOpen = d.Visible
-                       choose(dir, False)(d)
+                       Choose(d, dir, False)
                    End Sub)
             f.BtnAddFolderFiles.PerformClick()
-            Assert.Single(messages)
+            Assert.Equal({"请选择一个存在的文件夹！"}, messages)
             Assert.True(refusedStaysOpen)
-            Assert.Equal({"a.doc", "b.docx"}, f.ListBox1.Items.Cast(Of String)().Select(Function(p) p.Substring(dir.Length + 1)).OrderBy(Function(p) p))
+            Assert.Equal({"a.doc", "b.docx"}, listed())
             f.ListBox1.Items.Clear()
-            Answer(choose(dir, True))
+            Answer(Sub(d) Choose(d, dir, True))
             f.BtnAddFolderFiles.PerformClick()
-            Assert.Equal({"a.doc", "b.docx", "sub/d.doc", "sub/e.docx"}, f.ListBox1.Items.Cast(Of String)().Select(Function(p) p.Substring(dir.Length + 1)).OrderBy(Function(p) p))
+            Assert.Equal({"a.doc", "b.docx", "sub/d.doc", "sub/e.docx"}, listed())
         End Using
     End Sub
 

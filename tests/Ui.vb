@@ -16,10 +16,12 @@ Friend Module Ui
         t.Start()
     End Sub
 
-    ' Answers a message box with result, after adding its text to messages.
+    ' Answers a message box with result, after adding its text to messages. Mono never disposes
+    ' the box, so it is freed from its owner here: its finalizer would lay out the owner at exit.
     Function Reply(messages As List(Of String), Optional result As DialogResult = DialogResult.OK) As Action(Of Form)
         Return Sub(m)
                    messages.Add(m.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(m))
+                   m.Owner = Nothing
                    m.DialogResult = result
                End Sub
     End Function
