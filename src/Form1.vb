@@ -29,7 +29,7 @@ Public Class Form1
         Catch ex As Exception
             rtn = False
         End Try
-        If rtn = False Then MsgBox("本机没有安装（或没有完全安装）微软Word软件，无法使用此工具！", vbInformation, Me.Text) : Application.Exit()
+        If rtn = False Then MsgBox("本机没有安装（或没有完全安装）微软Word软件，无法使用此工具！", vbInformation, Me.Text) : Application.Exit() : Exit Sub
         strSerial = ClsPublic.GetSerialNumber()
         strRegCode = My.Settings.RegCode
         gIsReg = ClsPublic.VerifyReg1(strRegCode, strSerial)
@@ -94,79 +94,94 @@ Public Class Form1
         ' of the first file is processed, through the Exit For after the trial message and again
         ' after Close.
         gIsReg = ClsPublic.VerifyReg3(strRegCode)
-        For i = 0 To ListBox1.Items.Count - 1
-            lblStep.Text = (i + 1).ToString & "/" & ListBox1.Items.Count.ToString
-            ' The loop runs on the UI thread, so this lets the progress label repaint.
-            System.Windows.Forms.Application.DoEvents()
-            ' This looks for any running winword process, not this particular instance. A new
-            ' Application is created only when none is running at all, which is why the form warns
-            ' against opening Word documents during a run.
-            If Process.GetProcessesByName("winword").Length = 0 Then
-                oWordApplication = CreateObject("Word.Application")
-            End If
-            With oWordApplication.Documents
-                objDocument = .Open(ListBox1.Items(i).ToString)
-
-                ' Replacement.Highlight uses Word's default highlight colour, so the colour from
-                ' CmbColor is pushed into Word for each document before any replace runs.
-                oWordApplication.Options.DefaultHighlightColorIndex = cIdx
-
-                If RbClearHighlight.Checked = True Then
-                    ' In clear mode the keyword list is ignored, and all highlighting in the main
-                    ' document range is removed.
-                    objDocument.Range().HighlightColorIndex = Microsoft.Office.Interop.Word.WdColorIndex.wdNoHighlight
-                Else
-                    With oWordApplication.Selection
-                        '搜索第一个关键字位置
-                        For j = LBound(arr) To UBound(arr)
-                            ' Trim is used only for this test. The keyword itself is searched with
-                            ' any surrounding spaces kept.
-                            If Trim(arr(j)).Equals("") Then
-                                Continue For
-                            Else
-                                ' The Find object persists across keywords and documents, so
-                                ' formatting left from the previous search is cleared first.
-                                .Find.ClearFormatting()
-                                .Find.Replacement.ClearFormatting()
-                                With .Find
-                                    '搜索文本突出显示
-                                    .Replacement.Highlight = True
-                                    .Text = "" & arr(j) & ""
-                                    .Replacement.Text = "" & arr(j) & ""
-                                    .Forward = True
-                                    ' wdFindContinue with wdReplaceAll covers the whole document,
-                                    ' wherever the selection starts.
-                                    .Wrap = Microsoft.Office.Interop.Word.WdFindWrap.wdFindContinue
-                                    ' Without Format, the highlight in the replacement would not
-                                    ' be applied.
-                                    .Format = True
-                                    .MatchCase = False
-                                    .MatchWholeWord = False
-                                    ' Full-width and half-width forms of a character are treated
-                                    ' as different.
-                                    .MatchByte = True
-                                    .MatchWildcards = False
-                                    .MatchSoundsLike = False
-                                    .MatchAllWordForms = False
-                                End With
-                                .Find.Execute(Replace:=Microsoft.Office.Interop.Word.WdReplace.wdReplaceAll)
-
-                                '搜索下一个关键字位置
-                                If gIsReg = False Then MsgBox("试用版只能设置突出显示一个文件的一条项目。", MsgBoxStyle.Information, Me.Text) : Exit For
-                            End If
-                        Next
-                    End With
+        ' DoEvents in the loop would let the list and the options be changed mid-run, so the
+        ' window is disabled until the run ends.
+        Me.Enabled = False
+        Try
+            For i = 0 To ListBox1.Items.Count - 1
+                lblStep.Text = (i + 1).ToString & "/" & ListBox1.Items.Count.ToString
+                ' The loop runs on the UI thread, so this lets the progress label repaint.
+                System.Windows.Forms.Application.DoEvents()
+                ' This looks for any running winword process, not this particular instance. A new
+                ' Application is created only when none is running at all, which is why the form warns
+                ' against opening Word documents during a run.
+                If Process.GetProcessesByName("winword").Length = 0 Then
+                    oWordApplication = CreateObject("Word.Application")
                 End If
+                With oWordApplication.Documents
+                    objDocument = .Open(ListBox1.Items(i).ToString)
 
-            End With
-            ' The document is saved over the original file.
-            objDocument.Close(True)
-            If gIsReg = False Then Exit For
-        Next
+                    ' Replacement.Highlight uses Word's default highlight colour, so the colour from
+                    ' CmbColor is pushed into Word for each document before any replace runs.
+                    oWordApplication.Options.DefaultHighlightColorIndex = cIdx
+
+                    If RbClearHighlight.Checked = True Then
+                        ' In clear mode the keyword list is ignored, and all highlighting in the main
+                        ' document range is removed.
+                        objDocument.Range().HighlightColorIndex = Microsoft.Office.Interop.Word.WdColorIndex.wdNoHighlight
+                    Else
+                        With oWordApplication.Selection
+                            '搜索第一个关键字位置
+                            For j = LBound(arr) To UBound(arr)
+                                ' Trim is used only for this test. The keyword itself is searched with
+                                ' any surrounding spaces kept.
+                                If Trim(arr(j)).Equals("") Then
+                                    Continue For
+                                Else
+                                    ' The Find object persists across keywords and documents, so
+                                    ' formatting left from the previous search is cleared first.
+                                    .Find.ClearFormatting()
+                                    .Find.Replacement.ClearFormatting()
+                                    With .Find
+                                        '搜索文本突出显示
+                                        .Replacement.Highlight = True
+                                        .Text = "" & arr(j) & ""
+                                        .Replacement.Text = "" & arr(j) & ""
+                                        .Forward = True
+                                        ' wdFindContinue with wdReplaceAll covers the whole document,
+                                        ' wherever the selection starts.
+                                        .Wrap = Microsoft.Office.Interop.Word.WdFindWrap.wdFindContinue
+                                        ' Without Format, the highlight in the replacement would not
+                                        ' be applied.
+                                        .Format = True
+                                        .MatchCase = False
+                                        .MatchWholeWord = False
+                                        ' Full-width and half-width forms of a character are treated
+                                        ' as different.
+                                        .MatchByte = True
+                                        .MatchWildcards = False
+                                        .MatchSoundsLike = False
+                                        .MatchAllWordForms = False
+                                    End With
+                                    .Find.Execute(Replace:=Microsoft.Office.Interop.Word.WdReplace.wdReplaceAll)
+
+                                    '搜索下一个关键字位置
+                                    If gIsReg = False Then MsgBox("试用版只能设置突出显示一个文件的一条项目。", MsgBoxStyle.Information, Me.Text) : Exit For
+                                End If
+                            Next
+                        End With
+                    End If
+
+                End With
+                ' The document is saved over the original file.
+                objDocument.Close(True)
+                If gIsReg = False Then Exit For
+            Next
+        Catch ex As Exception
+            ' A file that can't be opened, searched or saved stops the run, and the document
+            ' still open is closed unsaved.
+            oWordApplication.Quit(False)
+            Me.Enabled = True
+            Cursor = [Default]
+            MsgBox(ex.Message, MsgBoxStyle.Critical, Me.Text)
+            If gIsReg = True Then BtnHighlight.Enabled = True
+            Exit Sub
+        End Try
         oWordApplication.Quit()
 
         objDocument = Nothing
         oWordApplication = Nothing
+        Me.Enabled = True
         Cursor = [Default]
         MsgBox("处理完成！", MsgBoxStyle.Information, Me.Text)
         ' In trial mode the button stays disabled after one run.

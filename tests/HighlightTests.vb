@@ -35,6 +35,21 @@ Public Class HighlightTests
     End Sub
 
     <Fact>
+    Sub AFileThatCannotBeOpenedStopsTheRunWithItsError()
+        Dim dir = NewFolder(), missing = Path.Combine(dir, "gone.docx"), messages As New List(Of String)
+        Using f = ShowForm1()
+            f.ListBox1.Items.Add(missing)
+            f.txtKeys.Text = "apple"
+            Answer(Reply(messages))
+            f.BtnHighlight.PerformClick()
+            Assert.Single(messages)
+            Assert.Contains("gone.docx", messages(0))
+            Assert.Equal(Cursors.Default, f.Cursor)
+            Assert.True(f.Enabled)
+        End Using
+    End Sub
+
+    <Fact>
     Sub TrialRefusesClearingHighlights()
         Dim messages As New List(Of String), shown As Form = Nothing
         Using f = ShowForm1()

@@ -45,7 +45,7 @@ Namespace Microsoft.Office.Interop.Word
         Property AutomationSecurity As Core.MsoAutomationSecurity
         ReadOnly Property Options As Options
         ReadOnly Property Selection As Selection
-        Sub Quit()
+        Sub Quit(Optional SaveChanges As Boolean = False)
     End Interface
 
     <ProgId("Word.Application")>
@@ -63,10 +63,10 @@ Namespace Microsoft.Office.Interop.Word
             Selection = New Selection(Me)
         End Sub
 
-        ' Closes what is still open, unsaved.
-        Public Sub Quit() Implements Application.Quit
+        ' Closes what is still open, unsaved unless SaveChanges.
+        Public Sub Quit(Optional SaveChanges As Boolean = False) Implements Application.Quit
             For Each doc In Documents.Items.ToArray()
-                doc.Close(False)
+                doc.Close(SaveChanges)
             Next
         End Sub
     End Class
