@@ -231,9 +231,9 @@ Public Class Form1
             .Multiselect = False
             .FileName = ""
             If .ShowDialog = Windows.Forms.DialogResult.OK Then
-                Dim objWriter As New System.IO.StreamReader(.FileName)
-                txtKeys.Text = objWriter.ReadToEnd
-                objWriter.Close()
+                Dim objReader As New System.IO.StreamReader(.FileName)
+                txtKeys.Text = objReader.ReadToEnd
+                objReader.Close()
             End If
         End With
     End Sub
