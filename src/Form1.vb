@@ -64,7 +64,7 @@ Public Class Form1
                 For i = 0 To .FileNames.Length - 1
                     ' Contains compares whole strings exactly, so the same path in different
                     ' letter case is added twice.
-                    If ListBox1.Items.Contains(.FileNames(i).ToString) = False Then ListBox1.Items.Add(.FileNames(i).ToString)
+                    If ListBox1.Items.Contains(.FileNames(i)) = False Then ListBox1.Items.Add(.FileNames(i))
                 Next
             End If
         End With
@@ -135,8 +135,8 @@ Public Class Form1
                                     With .Find
                                         '搜索文本突出显示
                                         .Replacement.Highlight = True
-                                        .Text = "" & arr(j) & ""
-                                        .Replacement.Text = "" & arr(j) & ""
+                                        .Text = arr(j)
+                                        .Replacement.Text = arr(j)
                                         .Forward = True
                                         ' wdFindContinue with wdReplaceAll covers the whole document,
                                         ' wherever the selection starts.
